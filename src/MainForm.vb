@@ -123,7 +123,7 @@ Public Class MainForm
                 ButtonStart.PerformClick()
             Case ControlChars.Cr
                 ButtonStart.PerformClick()
-            Case ControlChars.Esc
+            Case Chr(27)
                 ' Esc hides the window but does not close it, so no position is saved.
                 Me.Visible = False
             Case Else

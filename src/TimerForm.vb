@@ -262,9 +262,8 @@ Public Class TimerForm
 
   Se -= Elapsed
 
-  ' Setting Se to 59 rather than adding 60 is exact only when Elapsed is 1.
   If Se < 0 Then
-   Se = 59
+   Se += 60
    Mn -= 1
   End If
   If Mn < 0 Then
@@ -377,9 +376,8 @@ Public Class TimerForm
   'Time in Se only
   Se += Elapsed
 
-  ' Resetting to 0 rather than subtracting 60 is exact only when Elapsed is 1.
   If Se > 59 Then 'Convert to minutes
-   Se = 0
+   Se -= 60
    Mn += 1
   End If
 

@@ -1,0 +1,20 @@
+Namespace My
+
+    ''' <summary>
+    ''' Starts the program with TimerForm, ends it when TimerForm closes, and saves My.Settings then.
+    ''' </summary>
+    Partial Friend Class MyApplication
+
+        Public Sub New()
+            MyBase.New(Global.Microsoft.VisualBasic.ApplicationServices.AuthenticationMode.Windows)
+            Me.IsSingleInstance = False
+            Me.EnableVisualStyles = True
+            Me.SaveMySettingsOnExit = True
+            Me.ShutdownStyle = Global.Microsoft.VisualBasic.ApplicationServices.ShutdownMode.AfterMainFormCloses
+        End Sub
+
+        Protected Overrides Sub OnCreateMainForm()
+            Me.MainForm = Global.PhotoTimer.TimerForm
+        End Sub
+    End Class
+End Namespace
