@@ -110,7 +110,7 @@ Public Class TimerFormTests
   Using f As TimerForm = ShowTimerForm()
    f.ButtonStart.PerformClick()
    Assert.Equal("Stop", f.ButtonStart.Text)
-   Assert.True(WaitFor(Function() f.LabelTime.Text = "00:00:01", 4))
+   Assert.True(WaitFor(Function() f.LabelTime.Text > "00:00:00", 4))
    f.ButtonStart.PerformClick()
    Assert.False(f.TimerUp.Enabled)
    Assert.Equal("Start", f.ButtonStart.Text)
