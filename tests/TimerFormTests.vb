@@ -148,23 +148,23 @@ Public Class TimerFormTests
  <Fact>
  Public Sub RedColorsTurnEveryControlRedOnBlackAndBack()
   Using f As TimerForm = ShowTimerForm()
-   Dim before As New List(Of Color) From {f.BackColor, f.ForeColor}
-   For Each c As Control In f.Controls
-    before.Add(c.BackColor)
-    before.Add(c.ForeColor)
-   Next
+   Dim colors As Func(Of List(Of Color)) =
+    Function()
+     Dim all As New List(Of Color) From {f.BackColor, f.ForeColor}
+     For Each c As Control In f.Controls
+      all.Add(c.BackColor)
+      all.Add(c.ForeColor)
+     Next
+     Return all
+    End Function
+   Dim before As List(Of Color) = colors()
    f.CheckBoxRed.Checked = True
    For Each c As Control In f.Controls
     Assert.Equal(Color.Black, c.BackColor)
     Assert.Equal(Color.Firebrick, c.ForeColor)
    Next
    f.CheckBoxRed.Checked = False
-   Dim after As New List(Of Color) From {f.BackColor, f.ForeColor}
-   For Each c As Control In f.Controls
-    after.Add(c.BackColor)
-    after.Add(c.ForeColor)
-   Next
-   Assert.Equal(before, after)
+   Assert.Equal(before, colors())
   End Using
  End Sub
 
