@@ -241,6 +241,7 @@ Partial Class MainForm
         Me.Controls.Add(Me.LabelTime)
         Me.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
+        Me.KeyPreview = True
         Me.Name = "MainForm"
         Me.Text = "Photo Timer "
         Me.ResumeLayout(False)

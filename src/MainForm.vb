@@ -154,8 +154,9 @@ Public Class MainForm
     End Sub
 
     Public Sub ButtonStart_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonStart.Click
-        ' An all-zero entry is ignored, so Timer1 never gets an interval of zero.
-        If StartTime = "000000" Then
+        ' An all-zero entry does not start, so Timer1 never gets an interval of zero; a running timer
+        ' still stops.
+        If StartTime = "000000" And Not TimerRunning Then
             Return
         End If
 

@@ -184,7 +184,7 @@ Public Class TimerForm
   ButtonAlarmStop.Visible = False
 
   ' An all-zero entry means count up from zero, and Start then toggles TimerUp instead of the
-  ' countdown timers.
+  ' countdown timers; stopping also stops a countdown started from an earlier entry.
   If StartTime = "000000" Then
    CountUP = True
    'use CountUP to count upward from 000000
@@ -198,6 +198,8 @@ Public Class TimerForm
     Hr = 0
    Else
     TimerUp.Enabled = False
+    Timer1.Enabled = False
+    Timer2.Enabled = False
     TimerRunning = False
     ButtonStart.Text = "Start"
    End If
@@ -209,6 +211,7 @@ Public Class TimerForm
   If TimerRunning Then
    Timer1.Enabled = False
    Timer2.Enabled = False
+   TimerUp.Enabled = False
    ButtonStart.Text = "Start"
    TimerRunning = False
   Else           'Not TimerRunning
@@ -270,7 +273,7 @@ Public Class TimerForm
    Mn = 59
    Hr -= 1
   End If
-  If Hr < 0 Then Hr = 0
+  If Hr < 0 Then Hr = 0 : Mn = 0 : Se = 0
 
   UpdateTime()
 

@@ -71,6 +71,20 @@ Public Class TimerFormTests
    Assert.Equal("00:00:00", f.LabelTime.Text)
    Assert.Equal("Start", f.ButtonStart.Text)
    Assert.False(f.Timer1.Enabled)
+   ' A first tick over two seconds late borrows a minute with no second lost, and one past the end stops at zero.
+   f.Button10.PerformClick()
+   f.Button1.PerformClick()
+   f.Button11.PerformClick()
+   f.ButtonStart.PerformClick()
+   Threading.Thread.Sleep(2500)
+   Assert.True(WaitFor(Function() f.LabelTime.Text <> "00:01:00", 2))
+   Assert.InRange(f.LabelTime.Text, "00:00:55", "00:00:58")
+   f.Button10.PerformClick()
+   f.Button1.PerformClick()
+   f.ButtonStart.PerformClick()
+   Threading.Thread.Sleep(2500)
+   Assert.True(WaitFor(Function() f.ButtonAlarmStop.Visible And Not f.Timer2.Enabled, 2))
+   Assert.Equal("00:00:00", f.LabelTime.Text)
   End Using
  End Sub
 
@@ -87,6 +101,10 @@ Public Class TimerFormTests
    f.ButtonStart.PerformClick()
    Assert.Equal("00:00:05", f.LabelTime.Text)
    Assert.Equal("Stop", f.ButtonStart.Text)
+   ' Zeros typed over the entry while it runs make it a count-up entry; Stop still stops the countdown.
+   Press(f, "------s")
+   Assert.Equal("00:00:00", f.LabelSet.Text)
+   Assert.False(f.Timer1.Enabled Or f.Timer2.Enabled)
   End Using
  End Sub
 
@@ -114,6 +132,11 @@ Public Class TimerFormTests
    f.ButtonStart.PerformClick()
    Assert.False(f.TimerUp.Enabled)
    Assert.Equal("Start", f.ButtonStart.Text)
+   ' Digits typed while it counts up make Start stop it all the same.
+   f.ButtonStart.PerformClick()
+   f.Button5.PerformClick()
+   f.ButtonStart.PerformClick()
+   Assert.False(f.TimerUp.Enabled)
   End Using
  End Sub
 
@@ -198,6 +221,11 @@ Public Class TimerFormTests
    f.Button2.PerformClick()
    Assert.Equal("12:00:00", f.LabelSet.Text)
    Assert.Equal("   ^", f.LabelI.Text)
+   ' Reset while running leaves an all-zero entry, and Stop still stops.
+   f.ButtonStart.PerformClick()
+   f.Button10.PerformClick()
+   f.ButtonStart.PerformClick()
+   Assert.False(f.Timer1.Enabled Or f.Timer2.Enabled)
   End Using
  End Sub
 End Class
