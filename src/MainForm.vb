@@ -83,12 +83,12 @@ Public Class MainForm
     End Sub
 
 
-    Private Sub TimerForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub MainForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         My.Settings.TimerTop = Me.Top
         My.Settings.TimerLeft = Me.Left
     End Sub
 
-    Private Sub TimerForm_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles MyBase.KeyPress
+    Private Sub MainForm_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles MyBase.KeyPress
         ' Upper-casing lets r and s work as well as R and S.
         Dim key As String = UCase(e.KeyChar)
 
@@ -132,7 +132,7 @@ Public Class MainForm
     End Sub
 
 
-    Private Sub TimerForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub MainForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Indicator(1) = "^"
         Indicator(2) = " ^"
