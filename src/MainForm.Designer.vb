@@ -21,11 +21,11 @@ Partial Class MainForm
     Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(MainForm))
-        Me.Button11 = New System.Windows.Forms.Button()
+        Me.Button00 = New System.Windows.Forms.Button()
         Me.LabelI = New System.Windows.Forms.Label()
         Me.LabelSet = New System.Windows.Forms.Label()
         Me.Timer1 = New System.Windows.Forms.Timer(Me.components)
-        Me.Button10 = New System.Windows.Forms.Button()
+        Me.ButtonReset = New System.Windows.Forms.Button()
         Me.Button9 = New System.Windows.Forms.Button()
         Me.Button8 = New System.Windows.Forms.Button()
         Me.Button7 = New System.Windows.Forms.Button()
@@ -41,16 +41,16 @@ Partial Class MainForm
         Me.LabelTime = New System.Windows.Forms.Label()
         Me.SuspendLayout()
         '
-        'Button11
+        'Button00
         '
-        Me.Button11.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.Button11.Location = New System.Drawing.Point(244, 110)
-        Me.Button11.Name = "Button11"
-        Me.Button11.Size = New System.Drawing.Size(58, 28)
-        Me.Button11.TabIndex = 17
-        Me.Button11.TabStop = False
-        Me.Button11.Text = "&-00"
-        Me.Button11.UseVisualStyleBackColor = True
+        Me.Button00.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Button00.Location = New System.Drawing.Point(244, 110)
+        Me.Button00.Name = "Button00"
+        Me.Button00.Size = New System.Drawing.Size(58, 28)
+        Me.Button00.TabIndex = 17
+        Me.Button00.TabStop = False
+        Me.Button00.Text = "&-00"
+        Me.Button00.UseVisualStyleBackColor = True
         '
         'LabelI
         '
@@ -72,16 +72,16 @@ Partial Class MainForm
         Me.LabelSet.TabIndex = 29
         Me.LabelSet.Text = "00:00:00"
         '
-        'Button10
+        'ButtonReset
         '
-        Me.Button10.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.Button10.Location = New System.Drawing.Point(180, 110)
-        Me.Button10.Name = "Button10"
-        Me.Button10.Size = New System.Drawing.Size(58, 28)
-        Me.Button10.TabIndex = 28
-        Me.Button10.TabStop = False
-        Me.Button10.Text = "&Reset"
-        Me.Button10.UseVisualStyleBackColor = True
+        Me.ButtonReset.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.ButtonReset.Location = New System.Drawing.Point(180, 110)
+        Me.ButtonReset.Name = "ButtonReset"
+        Me.ButtonReset.Size = New System.Drawing.Size(58, 28)
+        Me.ButtonReset.TabIndex = 28
+        Me.ButtonReset.TabStop = False
+        Me.ButtonReset.Text = "&Reset"
+        Me.ButtonReset.UseVisualStyleBackColor = True
         '
         'Button9
         '
@@ -223,10 +223,10 @@ Partial Class MainForm
         Me.AutoScaleDimensions = New System.Drawing.SizeF(8.0!, 14.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(341, 147)
-        Me.Controls.Add(Me.Button11)
+        Me.Controls.Add(Me.Button00)
         Me.Controls.Add(Me.LabelI)
         Me.Controls.Add(Me.LabelSet)
-        Me.Controls.Add(Me.Button10)
+        Me.Controls.Add(Me.ButtonReset)
         Me.Controls.Add(Me.Button9)
         Me.Controls.Add(Me.Button8)
         Me.Controls.Add(Me.Button7)
@@ -248,11 +248,11 @@ Partial Class MainForm
         Me.PerformLayout()
 
     End Sub
-    Friend WithEvents Button11 As System.Windows.Forms.Button
+    Friend WithEvents Button00 As System.Windows.Forms.Button
     Friend WithEvents LabelI As System.Windows.Forms.Label
     Friend WithEvents LabelSet As System.Windows.Forms.Label
     Friend WithEvents Timer1 As System.Windows.Forms.Timer
-    Friend WithEvents Button10 As System.Windows.Forms.Button
+    Friend WithEvents ButtonReset As System.Windows.Forms.Button
     Friend WithEvents Button9 As System.Windows.Forms.Button
     Friend WithEvents Button8 As System.Windows.Forms.Button
     Friend WithEvents Button7 As System.Windows.Forms.Button

@@ -55,7 +55,7 @@ Public Class MainForm
         SetTime(0)
     End Sub
 
-    Private Sub Button10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button10.Click
+    Private Sub ButtonReset_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonReset.Click
         CurPos = 1
         StartTime = "000000"
         LabelStart = "00:00:00"
@@ -93,7 +93,7 @@ Public Class MainForm
         Dim key As String = UCase(e.KeyChar)
 
         Select Case key
-            ' Enters two zeros, the same as Button11.
+            ' Enters two zeros, the same as Button00.
             Case "-"
                 Button0.PerformClick()
                 Button0.PerformClick()
@@ -118,7 +118,7 @@ Public Class MainForm
             Case "9"
                 Button9.PerformClick()
             Case "R"
-                Button10.PerformClick()
+                ButtonReset.PerformClick()
             Case "S"
                 ButtonStart.PerformClick()
             Case ControlChars.Cr
@@ -148,7 +148,7 @@ Public Class MainForm
         Me.Left = My.Settings.TimerLeft
     End Sub
 
-    Private Sub Button11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button11.Click
+    Private Sub Button00_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button00.Click
         SetTime(0)
         SetTime(0)
     End Sub

@@ -21,10 +21,10 @@ Partial Class TimerForm
   Private Sub InitializeComponent()
    Me.components = New System.ComponentModel.Container
    Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(TimerForm))
-   Me.Button11 = New System.Windows.Forms.Button
+   Me.Button00 = New System.Windows.Forms.Button
    Me.LabelSet = New System.Windows.Forms.Label
    Me.Timer1 = New System.Windows.Forms.Timer(Me.components)
-   Me.Button10 = New System.Windows.Forms.Button
+   Me.ButtonReset = New System.Windows.Forms.Button
    Me.Button9 = New System.Windows.Forms.Button
    Me.Button8 = New System.Windows.Forms.Button
    Me.Button7 = New System.Windows.Forms.Button
@@ -45,16 +45,16 @@ Partial Class TimerForm
    Me.ButtonAlarmStop = New System.Windows.Forms.Button
    Me.SuspendLayout()
    '
-   'Button11
+   'Button00
    '
-   Me.Button11.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-   Me.Button11.Location = New System.Drawing.Point(243, 106)
-   Me.Button11.Name = "Button11"
-   Me.Button11.Size = New System.Drawing.Size(58, 28)
-   Me.Button11.TabIndex = 17
-   Me.Button11.TabStop = False
-   Me.Button11.Text = "00"
-   Me.Button11.UseVisualStyleBackColor = True
+   Me.Button00.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+   Me.Button00.Location = New System.Drawing.Point(243, 106)
+   Me.Button00.Name = "Button00"
+   Me.Button00.Size = New System.Drawing.Size(58, 28)
+   Me.Button00.TabIndex = 17
+   Me.Button00.TabStop = False
+   Me.Button00.Text = "00"
+   Me.Button00.UseVisualStyleBackColor = True
    '
    'LabelSet
    '
@@ -70,16 +70,16 @@ Partial Class TimerForm
    '
    Me.Timer1.Interval = 1000
    '
-   'Button10
+   'ButtonReset
    '
-   Me.Button10.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-   Me.Button10.Location = New System.Drawing.Point(243, 140)
-   Me.Button10.Name = "Button10"
-   Me.Button10.Size = New System.Drawing.Size(58, 22)
-   Me.Button10.TabIndex = 28
-   Me.Button10.TabStop = False
-   Me.Button10.Text = "Reset"
-   Me.Button10.UseVisualStyleBackColor = True
+   Me.ButtonReset.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+   Me.ButtonReset.Location = New System.Drawing.Point(243, 140)
+   Me.ButtonReset.Name = "ButtonReset"
+   Me.ButtonReset.Size = New System.Drawing.Size(58, 22)
+   Me.ButtonReset.TabIndex = 28
+   Me.ButtonReset.TabStop = False
+   Me.ButtonReset.Text = "Reset"
+   Me.ButtonReset.UseVisualStyleBackColor = True
    '
    'Button9
    '
@@ -271,9 +271,9 @@ Partial Class TimerForm
    Me.Controls.Add(Me.CheckBoxCont)
    Me.Controls.Add(Me.CheckBoxRed)
    Me.Controls.Add(Me.CheckBoxTop)
-   Me.Controls.Add(Me.Button11)
+   Me.Controls.Add(Me.Button00)
    Me.Controls.Add(Me.LabelSet)
-   Me.Controls.Add(Me.Button10)
+   Me.Controls.Add(Me.ButtonReset)
    Me.Controls.Add(Me.Button9)
    Me.Controls.Add(Me.Button8)
    Me.Controls.Add(Me.Button7)
@@ -295,10 +295,10 @@ Partial Class TimerForm
    Me.PerformLayout()
 
   End Sub
-  Friend WithEvents Button11 As System.Windows.Forms.Button
+  Friend WithEvents Button00 As System.Windows.Forms.Button
   Friend WithEvents LabelSet As System.Windows.Forms.Label
   Friend WithEvents Timer1 As System.Windows.Forms.Timer
-  Friend WithEvents Button10 As System.Windows.Forms.Button
+  Friend WithEvents ButtonReset As System.Windows.Forms.Button
   Friend WithEvents Button9 As System.Windows.Forms.Button
   Friend WithEvents Button8 As System.Windows.Forms.Button
   Friend WithEvents Button7 As System.Windows.Forms.Button

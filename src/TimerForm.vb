@@ -57,7 +57,7 @@ Public Class TimerForm
   SetTime(0)
  End Sub
 
- Private Sub Button10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button10.Click
+ Private Sub ButtonReset_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonReset.Click
   ' Resetting CurPos makes the next digit start a fresh entry.
   CurPos = 6
   Timer1.Enabled = False
@@ -129,7 +129,7 @@ Public Class TimerForm
    Case "9"
     Button9.PerformClick()
    Case "R"
-    Button10.PerformClick()
+    ButtonReset.PerformClick()
    Case "S"
     ButtonStart.PerformClick()
    Case Chr(13)
@@ -175,7 +175,7 @@ Public Class TimerForm
   Next
  End Sub
 
- Private Sub Button11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button11.Click
+ Private Sub Button00_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button00.Click
   SetTime(0)
   SetTime(0)
  End Sub
@@ -334,8 +334,8 @@ Public Class TimerForm
    Me.Button7.FlatStyle = FlatStyle.Flat
    Me.Button8.FlatStyle = FlatStyle.Flat
    Me.Button9.FlatStyle = FlatStyle.Flat
-   Me.Button10.FlatStyle = FlatStyle.Flat
-   Me.Button11.FlatStyle = FlatStyle.Flat
+   Me.ButtonReset.FlatStyle = FlatStyle.Flat
+   Me.Button00.FlatStyle = FlatStyle.Flat
    Me.ButtonAlarmStop.FlatStyle = FlatStyle.Flat
    Me.CheckBoxTop.FlatStyle = FlatStyle.Flat
    Me.CheckBoxRed.FlatStyle = FlatStyle.Flat
@@ -361,8 +361,8 @@ Public Class TimerForm
    Me.Button7.FlatStyle = FlatStyle.Standard
    Me.Button8.FlatStyle = FlatStyle.Standard
    Me.Button9.FlatStyle = FlatStyle.Standard
-   Me.Button10.FlatStyle = FlatStyle.Standard
-   Me.Button11.FlatStyle = FlatStyle.Standard
+   Me.ButtonReset.FlatStyle = FlatStyle.Standard
+   Me.Button00.FlatStyle = FlatStyle.Standard
    Me.ButtonAlarmStop.FlatStyle = FlatStyle.Standard
    Me.CheckBoxTop.FlatStyle = FlatStyle.Standard
    Me.CheckBoxRed.FlatStyle = FlatStyle.Standard

@@ -40,7 +40,7 @@ Public Class TimerFormTests
    f.Button2.PerformClick()
    f.Button3.PerformClick()
    Assert.Equal("00:01:23", f.LabelSet.Text)
-   f.Button11.PerformClick()
+   f.Button00.PerformClick()
    Assert.Equal("01:23:00", f.LabelSet.Text)
   End Using
  End Sub
@@ -72,14 +72,14 @@ Public Class TimerFormTests
    Assert.Equal("Start", f.ButtonStart.Text)
    Assert.False(f.Timer1.Enabled)
    ' A first tick over two seconds late borrows a minute with no second lost, and one past the end stops at zero.
-   f.Button10.PerformClick()
+   f.ButtonReset.PerformClick()
    f.Button1.PerformClick()
-   f.Button11.PerformClick()
+   f.Button00.PerformClick()
    f.ButtonStart.PerformClick()
    Threading.Thread.Sleep(2500)
    Assert.True(WaitFor(Function() f.LabelTime.Text <> "00:01:00", 2))
    Assert.InRange(f.LabelTime.Text, "00:00:55", "00:00:58")
-   f.Button10.PerformClick()
+   f.ButtonReset.PerformClick()
    f.Button1.PerformClick()
    f.ButtonStart.PerformClick()
    Threading.Thread.Sleep(2500)
@@ -145,14 +145,14 @@ Public Class TimerFormTests
   Using f As TimerForm = ShowTimerForm()
    f.Button9.PerformClick()
    f.ButtonStart.PerformClick()
-   f.Button10.PerformClick()
+   f.ButtonReset.PerformClick()
    Assert.False(f.Timer1.Enabled Or f.Timer2.Enabled)
    Assert.Equal("00:00:00", f.LabelSet.Text)
    Assert.Equal("00:00:00", f.LabelTime.Text)
    Assert.Equal("Start", f.ButtonStart.Text)
    f.ButtonStart.PerformClick()
    Assert.True(f.TimerUp.Enabled)
-   f.Button10.PerformClick()
+   f.ButtonReset.PerformClick()
    Assert.False(f.TimerUp.Enabled)
   End Using
  End Sub
@@ -223,7 +223,7 @@ Public Class TimerFormTests
    Assert.Equal("   ^", f.LabelI.Text)
    ' Reset while running leaves an all-zero entry, and Stop still stops.
    f.ButtonStart.PerformClick()
-   f.Button10.PerformClick()
+   f.ButtonReset.PerformClick()
    f.ButtonStart.PerformClick()
    Assert.False(f.Timer1.Enabled Or f.Timer2.Enabled)
   End Using
