@@ -72,7 +72,7 @@ Public Class MainForm
             CurPos = 1
         End If
         ' Mid replaces characters in place, so StartTime stays six characters long.
-        Mid(StartTime, CurPos, 1) = CStr(t)
+        Mid(StartTime, CurPos, 1) = t
         ' Digits are copied around the colons at label positions 3 and 6.
         Mid(LabelStart, 1, 2) = Mid(StartTime, 1, 2)
         Mid(LabelStart, 4, 2) = Mid(StartTime, 3, 2)
@@ -90,9 +90,7 @@ Public Class MainForm
 
     Private Sub MainForm_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles MyBase.KeyPress
         ' Upper-casing lets r and s work as well as R and S.
-        Dim key As String = UCase(e.KeyChar)
-
-        Select Case key
+        Select Case UCase(e.KeyChar)
             ' Enters two zeros, the same as Button00.
             Case "-"
                 Button0.PerformClick()
@@ -123,7 +121,7 @@ Public Class MainForm
                 ButtonStart.PerformClick()
             Case ControlChars.Cr
                 ButtonStart.PerformClick()
-            Case Chr(27)
+            Case ChrW(Keys.Escape)
                 ' Esc hides the window but does not close it, so no position is saved.
                 Me.Visible = False
             Case Else
@@ -174,11 +172,11 @@ Public Class MainForm
 
             UpdateTime()
             ' Timer1 is one-shot for the whole span, e.g. 01:30:05 gives (3600 + 1800 + 5) * 1000
-            ' = 5405000 ms. The largest entry, 99:99:99, is 362439000 ms and still fits CInt.
+            ' = 5405000 ms. The largest entry, 99:99:99, is 362439000 ms and still fits an Integer.
             ' Timer2 only drives the display.
             TimerValue = (Hr * 3600 + Mn * 60 + Se) * 1000
 
-            Timer1.Interval = CInt(TimerValue)
+            Timer1.Interval = TimerValue
             Timer1.Enabled = True
             Timer2.Enabled = True
             ButtonStart.Text = "Stop"
@@ -231,21 +229,21 @@ Public Class MainForm
     Private Sub UpdateTime()
 
         If Hr < 10 Then
-            Timer = "0" & CStr(Hr) & ":"
+            Timer = "0" & Hr & ":"
         Else
-            Timer = CStr(Hr) & ":"
+            Timer = Hr & ":"
         End If
 
         If Mn < 10 Then
-            Timer = Timer & "0" & CStr(Mn) & ":"
+            Timer = Timer & "0" & Mn & ":"
         Else
-            Timer = Timer & CStr(Mn) & ":"
+            Timer = Timer & Mn & ":"
         End If
 
         If Se < 10 Then
-            Timer = Timer & "0" & CStr(Se)
+            Timer = Timer & "0" & Se
         Else
-            Timer = Timer & CStr(Se)
+            Timer = Timer & Se
         End If
 
         LabelTime.Text = Timer
