@@ -132,9 +132,9 @@ Public Class TimerForm
     ButtonReset.PerformClick()
    Case "S"
     ButtonStart.PerformClick()
-   Case Chr(13)
+   Case ControlChars.Cr
     ButtonStart.PerformClick()
-   Case Chr(27)
+   Case ChrW(Keys.Escape)
     ' This hides the form instead of closing it, so FormClosing does not run and the position is
     ' not saved here.
     Me.Visible = False
@@ -192,7 +192,7 @@ Public Class TimerForm
     TimerUp.Enabled = True
     TimerRunning = True
     ButtonStart.Text = "Stop"
-    TickBegin = Int(DateTime.Now.Ticks / 10000000)
+    TickBegin = Int(DateTime.Now.Ticks / TimeSpan.TicksPerSecond)
     Se = 0
     Mn = 0
     Hr = 0
@@ -231,7 +231,7 @@ Public Class TimerForm
    Timer2.Enabled = True
    ButtonStart.Text = "Stop"
    TimerRunning = True
-   TickBegin = Int(DateTime.Now.Ticks / 10000000)
+   TickBegin = Int(DateTime.Now.Ticks / TimeSpan.TicksPerSecond)
   End If
  End Sub
 
@@ -257,9 +257,9 @@ Public Class TimerForm
 
  Private Sub Timer2_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer2.Tick
   Dim Elapsed As Long
-  ' Ticks are 100 ns, so dividing by 10,000,000 and truncating gives whole seconds. Elapsed counts
+  ' Ticks are 100 ns, so dividing by TicksPerSecond and truncating gives whole seconds. Elapsed counts
   ' the second boundaries crossed since the last tick.
-  Dim TickNow As Long = Int(DateTime.Now.Ticks / 10000000)
+  Dim TickNow As Long = Int(DateTime.Now.Ticks / TimeSpan.TicksPerSecond)
   Elapsed = TickNow - TickBegin
   TickBegin = TickNow
 
@@ -372,7 +372,7 @@ Public Class TimerForm
 
  Private Sub TimerUp_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TimerUp.Tick
   Dim Elapsed As Long
-  Dim TickNow As Long = Int(DateTime.Now.Ticks / 10000000)
+  Dim TickNow As Long = Int(DateTime.Now.Ticks / TimeSpan.TicksPerSecond)
   Elapsed = TickNow - TickBegin
   TickBegin = TickNow
 

@@ -52,7 +52,7 @@ Public Class TimerFormTests
    Assert.Equal("00:12:00", f.LabelSet.Text)
    Press(f, "s")
    Assert.Equal("Stop", f.ButtonStart.Text)
-   Press(f, Chr(13))
+   Press(f, ControlChars.Cr)
    Assert.Equal("Start", f.ButtonStart.Text)
    Press(f, "r")
    Assert.Equal("00:00:00", f.LabelSet.Text)
